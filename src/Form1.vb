@@ -61,8 +61,7 @@ Public Class Form1
 
     Public Sub comprobar_robocopy()
         Dim str As String = "algo"
-        ' This runs on the worker thread and touches controls only because Form1_Load sets
-        ' CheckForIllegalCrossThreadCalls to False.
+        ' This runs on the worker thread; Form1_Load sets CheckForIllegalCrossThreadCalls to False.
         ListBox1.TopIndex = ListBox1.Items.Count
         Dim st, temp As String
 
@@ -77,34 +76,38 @@ Public Class Form1
                 Dim data() As Byte = {CByte(st)}
                 str = System.Text.Encoding.UTF8.GetString(data) & .ReadLine
 
-                If str.Contains("%") Then 'Diferentes comportamientos según estemos actualizando lista o progreso... 
-                    ' InStr is 1-based, so Substring(0, pos - 1) is the number alone, e.g. "45"
-                    ' from "45%". Only a value above 0 is treated as progress.
-                    If (CDbl(str.Substring(0, InStr(str, "%") - 1)) > 0) Then 'Convertir a número, si se puede.
-                        ' Needs at least two items. Everything up to the first "%" is dropped from
-                        ' the item before last.
-                        temp = CStr(ListBox1.Items.Item(ListBox1.Items.Count - 2))
-                        temp = temp.Remove(0, InStr(temp, "%")) 'Eliminamos el valor actual
-                        If Not InStr(CStr(Me.ListBox1.Items.Item(ListBox1.Items.Count - 1)), "%") > 0 Then
-                            ' The new percentage goes in front of the last item, replacing an
-                            ' older one if present.
-                            Me.ListBox1.Items(ListBox1.Items.Count - 1) = str.Substring(0, InStr(str, "%")) & Me.ListBox1.Items.Item(ListBox1.Items.Count - 1)
+                ' The list is changed on the window's own thread: under Mono, a control changed from
+                ' this thread can hang both threads.
+                Me.Invoke(New MethodInvoker(Sub()
+                    If str.Contains("%") Then 'Diferentes comportamientos según estemos actualizando lista o progreso... 
+                        ' InStr is 1-based, so Substring(0, pos - 1) is the number alone, e.g. "45"
+                        ' from "45%". Only a value above 0 is treated as progress.
+                        If (CDbl(str.Substring(0, InStr(str, "%") - 1)) > 0) Then 'Convertir a número, si se puede.
+                            ' Needs at least two items. Everything up to the first "%" is dropped from
+                            ' the item before last.
+                            temp = CStr(ListBox1.Items.Item(ListBox1.Items.Count - 2))
+                            temp = temp.Remove(0, InStr(temp, "%")) 'Eliminamos el valor actual
+                            If Not InStr(CStr(Me.ListBox1.Items.Item(ListBox1.Items.Count - 1)), "%") > 0 Then
+                                ' The new percentage goes in front of the last item, replacing an
+                                ' older one if present.
+                                Me.ListBox1.Items(ListBox1.Items.Count - 1) = str.Substring(0, InStr(str, "%")) & Me.ListBox1.Items.Item(ListBox1.Items.Count - 1)
+                            Else
+                                Me.ListBox1.Items(ListBox1.Items.Count - 1) = str.Substring(0, InStr(str, "%")) + temp 'el %
+                            End If
                         Else
-                            Me.ListBox1.Items(ListBox1.Items.Count - 1) = str.Substring(0, InStr(str, "%")) + temp 'el %
+                            Me.ListBox1.Items.Add(str) 'Droppear valores con % que no empiezan con numero. 
                         End If
                     Else
-                        Me.ListBox1.Items.Add(str) 'Droppear valores con % que no empiezan con numero. 
+                        Me.ListBox1.Items.Add(str) 'El compoertamiento por defecto es agregar items.
                     End If
-                Else
-                    Me.ListBox1.Items.Add(str) 'El compoertamiento por defecto es agregar items.
-                End If
-                Me.ListBox1.SelectedIndex = ListBox1.Items.Count - 1
+                    Me.ListBox1.SelectedIndex = ListBox1.Items.Count - 1
+                End Sub))
                 ' Read returns -1 at end of stream, which ends the loop. Killing the process from
                 ' btCopiar_Click also ends it here.
                 st = CStr(.Read())
             Loop
         End With
-        restablecer_controles()
+        Me.Invoke(New restablecer_controlesCallBack(AddressOf restablecer_controles))
     End Sub
 
     Private Sub restablecer_controles()
