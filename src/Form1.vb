@@ -31,9 +31,9 @@ Public Class Form1
         Me.Size = New System.Drawing.Size(Me.Size.Width, Me.MaximumSize.Height)
 
         Me.proceso.StartInfo.FileName = Me.rutaRoboCopy
-        ' The trailing backslash is trimmed so it cannot escape the closing quote. /E includes
-        ' subfolders, /R is the retry count, /W the wait in seconds.
-        Me.proceso.StartInfo.Arguments = """" + Me.tbOrigen.Text.TrimEnd("\"c) + """ """ + Me.tbDestino.Text.TrimEnd("\"c) + """ /E /R:" & Me.nUDReintentar.Value & " /W:" & Me.nUDSegundos.Value
+        ' A trailing backslash would escape the closing quote, so it is written doubled: a drive root
+        ' such as C:\ keeps its backslash. /E includes subfolders, /R is the retry count, /W the wait in seconds.
+        Me.proceso.StartInfo.Arguments = """" + Me.tbOrigen.Text.TrimEnd("\"c) + If(Me.tbOrigen.Text.EndsWith("\"), "\\", "") + """ """ + Me.tbDestino.Text.TrimEnd("\"c) + If(Me.tbDestino.Text.EndsWith("\"), "\\", "") + """ /E /R:" & Me.nUDReintentar.Value & " /W:" & Me.nUDSegundos.Value
         ' /SEC copies the original permissions.
         If Not Me.rbNuevos.Checked Then
             Me.proceso.StartInfo.Arguments += " /SEC"
@@ -61,8 +61,8 @@ Public Class Form1
 
     Public Sub comprobar_robocopy()
         Dim str As String = "algo"
-        ' This runs on the worker thread; Form1_Load sets CheckForIllegalCrossThreadCalls to False.
-        ListBox1.TopIndex = ListBox1.Items.Count
+        ' This runs on the worker thread: the list is changed on the window's thread.
+        Me.Invoke(New MethodInvoker(Sub() ListBox1.TopIndex = ListBox1.Items.Count))
         Dim st, temp As String
 
 
@@ -72,17 +72,16 @@ Public Class Form1
             Do Until st = "-1"
                 ' Read below took the first character of the next line to detect the end of
                 ' output. Its code is turned back into a character and put before ReadLine.
-                ' Example: Read returns 72, st is "72", and byte 72 decodes to "H".
-                Dim data() As Byte = {CByte(st)}
-                str = System.Text.Encoding.UTF8.GetString(data) & .ReadLine
+                ' Example: Read returns 72, st is "72", and ChrW(72) is "H".
+                str = ChrW(CInt(st)) & .ReadLine
 
                 ' The list is changed on the window's own thread: under Mono, a control changed from
                 ' this thread can hang both threads.
                 Me.Invoke(New MethodInvoker(Sub()
                     If str.Contains("%") Then 'Diferentes comportamientos según estemos actualizando lista o progreso... 
                         ' InStr is 1-based, so Substring(0, pos - 1) is the number alone, e.g. "45"
-                        ' from "45%". Only a value above 0 is treated as progress.
-                        If (CDbl(str.Substring(0, InStr(str, "%") - 1)) > 0) Then 'Convertir a número, si se puede.
+                        ' from "45%". Only a number above 0 is treated as progress.
+                        If IsNumeric(str.Substring(0, InStr(str, "%") - 1)) AndAlso (CDbl(str.Substring(0, InStr(str, "%") - 1)) > 0) Then 'Convertir a número, si se puede.
                             ' Needs at least two items. Everything up to the first "%" is dropped from
                             ' the item before last.
                             temp = CStr(ListBox1.Items.Item(ListBox1.Items.Count - 2))
@@ -131,7 +130,7 @@ Public Class Form1
         If btCopiar.Text = "Copiar" Then
             Me.EjecutarRoboCopy()
         Else
-            Me.proceso.Kill()
+            If Not Me.proceso.HasExited Then Me.proceso.Kill()
             Me.restablecer_controles()
 
         End If

@@ -103,6 +103,7 @@ Public Class Form1Tests
         For i As Integer = 1 To 100 ' Enough for the list to scroll many times.
             IO.File.WriteAllText(IO.Path.Combine(origen, "sub", i & ".txt"), "")
         Next
+        IO.File.WriteAllText(IO.Path.Combine(origen, "50%.txt"), "") ' A "%" that is no progress.
         Iniciar(origen)
         Assert.Equal("Parar", form.btCopiar.Text)
         Assert.True(form.ProgressBar1.Visible AndAlso form.ListBox1.Visible)
@@ -113,6 +114,7 @@ Public Class Form1Tests
         Assert.Equal("uno", IO.File.ReadAllText(IO.Path.Combine(destino, "a.txt")))
         Assert.Equal("dos", IO.File.ReadAllText(IO.Path.Combine(destino, "sub", "b.txt")))
         Assert.Equal(101, IO.Directory.GetFiles(IO.Path.Combine(destino, "sub")).Length)
+        Assert.True(IO.File.Exists(IO.Path.Combine(destino, "50%.txt")))
         Assert.Contains(Lista(), Function(l) l.StartsWith("100%") AndAlso l.EndsWith(vbTab & "a.txt"))
         Assert.Contains(Lista(), Function(l) l.StartsWith("100%") AndAlso l.EndsWith(vbTab & "b.txt"))
         AssertControlesDevueltos()
@@ -162,9 +164,12 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub OrigenVacio_MuestraElErrorDeRobocopy()
+    Public Sub OrigenErroneo_MuestraElErrorDeRobocopy()
         Copiar("")
         Assert.Contains(Lista(), Function(l) l.StartsWith("ERROR: no existe la carpeta de origen"))
         AssertControlesDevueltos()
+        ' A drive root reaches robocopy whole, not as "C:", that drive's current folder.
+        Copiar("C:\")
+        Assert.Contains("ERROR: no existe la carpeta de origen ""C:\""", Lista())
     End Sub
 End Class
