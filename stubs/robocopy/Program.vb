@@ -1,7 +1,7 @@
 ' Stand-in for Windows' robocopy.exe, which this machine lacks (not Microsoft's program). It does what
 ' Form1 asks of it, robocopy "<origen>" "<destino>" /E /R:<n> /W:<s> [/SEC], for real, and prints its
 ' output in the form Form1.comprobar_robocopy reads: each copied file's line, then its progress as
-' percentages, each ended by a carriage return. No "%" is printed anywhere else.
+' percentages, each ended by a carriage return. No other "%" is printed, but for one in a name.
 Module Program
 
     Function Main(ByVal args As String()) As Integer
