@@ -67,7 +67,6 @@ Public Class Form1
 
 
         With Me.proceso.StandardOutput
-            Dim builder As New Text.StringBuilder("")
 
             Do Until st = "-1"
                 ' Read below took the first character of the next line to detect the end of
