@@ -149,8 +149,8 @@ Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Searched in this order; if none is found the program ends.
-        If IO.File.Exists(Environment.SystemDirectory.ToString & "\robocopy.exe") Then 'XP, Vista y 2003 Server.
-            Me.rutaRoboCopy = System.Environment.SystemDirectory.ToString & "\robocopy.exe"
+        If IO.File.Exists(Environment.SystemDirectory & "\robocopy.exe") Then 'XP, Vista y 2003 Server.
+            Me.rutaRoboCopy = System.Environment.SystemDirectory & "\robocopy.exe"
         ElseIf IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Windows Resource Kits\Tools\robocopy.exe") Then '2000
             Me.rutaRoboCopy = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\Windows Resource Kits\Tools\robocopy.exe"
         ElseIf IO.File.Exists(IO.Path.GetDirectoryName(Application.ExecutablePath) & "\robocopy.exe") Then
